@@ -1,0 +1,5 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+Public Class Report_Excel
+    Inherits ReportClass
+End Class

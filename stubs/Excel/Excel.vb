@@ -179,8 +179,8 @@ Namespace Microsoft.Office.Interop.Excel
         ' A format of the range: read from its first cell, assigned to each of its cells.
         Friend Property Attr(ByVal name As String) As Object
             Get
-                Dim first = Sheet.Cell(Row1, Col1)
-                Return If(first.ContainsKey(name), first(name), Nothing)
+                Dim first As Dictionary(Of String, Object) = Nothing
+                Return If(Sheet.Cells_.TryGetValue((Row1, Col1), first) AndAlso first.ContainsKey(name), first(name), Nothing)
             End Get
             Set(ByVal value As Object)
                 For r = Row1 To Row2

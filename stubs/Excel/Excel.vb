@@ -90,7 +90,7 @@ Namespace Microsoft.Office.Interop.Excel
             Dim font = CType(book.CreateFont(), XSSFFont)
             font.FontName = If(attrs.ContainsKey("Font.Name"), attrs("Font.Name"), "Calibri")
             font.FontHeightInPoints = If(attrs.ContainsKey("Font.Size"), attrs("Font.Size"), 11)
-            font.IsBold = attrs.ContainsKey("Font.FontStyle") AndAlso attrs("Font.FontStyle").ToString().Contains("Bold")
+            font.IsBold = Worksheet.IsBold(attrs)
             If attrs.ContainsKey("Font.Color") Then font.SetColor(New XSSFColor(RgbBytes(attrs("Font.Color"))))
             style.SetFont(font)
             If attrs.ContainsKey("Interior.Color") Then
@@ -150,6 +150,10 @@ Namespace Microsoft.Office.Interop.Excel
                                  If(rows.Min() < 0, LastRow, rows.Max()), If(cols.Min() < 0, LastColumn, cols.Max()))
             End Get
         End Property
+
+        Friend Shared Function IsBold(ByVal attrs As Dictionary(Of String, Object)) As Boolean
+            Return attrs.ContainsKey("Font.FontStyle") AndAlso attrs("Font.FontStyle").ToString().Contains("Bold")
+        End Function
 
         Friend Function Cell(ByVal row As Integer, ByVal col As Integer) As Dictionary(Of String, Object)
             If Not Cells_.ContainsKey((row, col)) Then Cells_((row, col)) = New Dictionary(Of String, Object)
@@ -254,7 +258,7 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each entry In Sheet.Cells_.Where(Function(e) e.Key.Item2 = column AndAlso e.Value.ContainsKey("Value"))
                     Dim attrs = entry.Value
                     Dim size = If(attrs.ContainsKey("Font.Size"), CDbl(attrs("Font.Size")), 11.0)
-                    Dim bold = If(attrs.ContainsKey("Font.FontStyle") AndAlso attrs("Font.FontStyle").ToString().Contains("Bold"), 1.1, 1.0)
+                    Dim bold = If(Worksheet.IsBold(attrs), 1.1, 1.0)
                     widest = Math.Max(widest, attrs("Value").ToString().Length * size / 11 * bold + 1)
                 Next
                 If widest > 0 Then Sheet.Widths(c) = widest

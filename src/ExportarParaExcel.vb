@@ -105,13 +105,14 @@ Partial Public Class ExportarParaExcel
             MessageBox.Show("Tentativa de exportar dados inválidos.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             Me.Cursor = Cursors.WaitCursor
+            Dim exportou As Boolean = True
             If RadioButtonCrystal.Checked Then
-                ' Removes any earlier file first, so the export writes a new one.
-                deletaArquivo("F:\dados\CrystalExporta.xls")
                 Dim CrystalDiskOption As New DiskFileDestinationOptions
                 Dim CrystalXLSOption As New ExcelFormatOptions
 
                 Try
+                    ' Removes any earlier file first, so the export writes a new one.
+                    deletaArquivo("F:\dados\CrystalExporta.xls")
                     ' Define o local onde o arquivo será salvo
                     CrystalDiskOption.DiskFileName = "F:\Dados\CrystalExporta.xls"
                     ' Define as informações de exportação
@@ -125,14 +126,12 @@ Partial Public Class ExportarParaExcel
                     Rpt.Export()
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    exportou = False
                 Finally
                     CrystalXLSOption = Nothing
                     CrystalDiskOption = Nothing
                 End Try
             ElseIf RadioButtonExcel.Checked Then
-                ' Removes the previous file first, so SaveAs does not find an existing file at
-                ' that name.
-                deletaArquivo("F:\Dados\CrystalExport.xlsx")
                 'Criação do objeto Excel
                 Dim oExcel As Excel.Application
                 oExcel = New Excel.Application
@@ -140,6 +139,9 @@ Partial Public Class ExportarParaExcel
                 Dim oSheet As Excel.Worksheet = Nothing
                 Try
                     oBook = oExcel.Workbooks.Add
+                    ' Removes the previous file first, so SaveAs does not find an existing file at
+                    ' that name.
+                    deletaArquivo("F:\Dados\CrystalExport.xlsx")
 
                     ' Needs the new workbook to have at least two sheets. The helpers look these
                     ' sheets up again by the names "Category" and "Products", so the names must
@@ -156,6 +158,7 @@ Partial Public Class ExportarParaExcel
                     oBook.SaveAs("F:\Dados\CrystalExport")
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    exportou = False
                 Finally
                     ' Fecha Workbook
                     oBook.Close()
@@ -165,7 +168,7 @@ Partial Public Class ExportarParaExcel
                     oExcel = Nothing
                 End Try
             End If
-            MessageBox.Show("Relatório exportado com sucesso.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If exportou Then MessageBox.Show("Relatório exportado com sucesso.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Cursor = Cursors.Default
         End If
     End Sub

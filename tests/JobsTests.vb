@@ -69,6 +69,10 @@ Public Class JobsTests
     Public Sub ExportarCrystalWritesTheXls()
         File.Delete(CrystalFile)
         Using form = ReportedForm()
+            ' btnExportar first deletes the name with a lower-case d.
+            Dim messages = ExportWhileLocked(form, "F:\dados\CrystalExporta.xls")
+            Assert.NotEqual("Relatório exportado com sucesso.", Assert.Single(messages))
+            Assert.Equal(Cursors.Default, form.Cursor)
             Assert.Equal({"Relatório exportado com sucesso."}, Click(form, "btnExportar"))
         End Using
         Dim book As New HSSFWorkbook(File.OpenRead(CrystalFile))
@@ -95,6 +99,8 @@ Public Class JobsTests
         File.Delete(ExcelFile)
         Using form = ReportedForm()
             CType(form.Controls.Find("RadioButtonExcel", True)(0), RadioButton).Checked = True
+            Assert.NotEqual("Relatório exportado com sucesso.", Assert.Single(ExportWhileLocked(form, ExcelFile)))
+            Assert.Equal(Cursors.Default, form.Cursor)
             Assert.Equal({"Relatório exportado com sucesso."}, Click(form, "btnExportar"))
         End Using
         Dim book As New XSSFWorkbook(File.OpenRead(ExcelFile))
@@ -158,6 +164,18 @@ Public Class JobsTests
             CType(form.Controls.Find(button, True)(0), Button).PerformClick()
         End Using
         Return messages
+    End Function
+
+    ' Clicks Exportar while the file that it deletes first can't be deleted, as one open in Excel.
+    Private Function ExportWhileLocked(ByVal form As Form, ByVal locked As String) As List(Of String)
+        File.WriteAllText(locked, "")
+        Process.Start(New ProcessStartInfo("chattr", "+i """ & locked & """") With {.UseShellExecute = False}).WaitForExit()
+        Try
+            Return Click(form, "btnExportar")
+        Finally
+            Process.Start(New ProcessStartInfo("chattr", "-i """ & locked & """") With {.UseShellExecute = False}).WaitForExit()
+            File.Delete(locked)
+        End Try
     End Function
 
     ' The rows that the database script holds, read from it with SQLite.

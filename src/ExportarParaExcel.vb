@@ -183,40 +183,40 @@ Partial Public Class ExportarParaExcel
     ''' Writes headers in row 1 and table row i in worksheet row i + 2, since Excel rows start at 1
     ''' and row 1 holds the headers.
     ''' </summary>
-    Private Sub salvaDadosFolhaCategoria(ByRef Cat_WorkBook As Excel.Workbook, ByRef Cal_WorkSheet As Excel.Worksheet, ByVal Total As Integer)
+    Private Sub salvaDadosFolhaCategoria(ByRef Cat_WorkBook As Excel.Workbook, ByRef Cat_WorkSheet As Excel.Worksheet, ByVal Total As Integer)
         Dim FContador As Integer
         Dim Faixa As Excel.Range
-        Cal_WorkSheet.Cells(1, 1) = "Category ID"
-        Cal_WorkSheet.Cells(1, 2) = "Category"
-        Cal_WorkSheet.Cells(1, 3) = "Description"
-        Cal_WorkSheet.Range("A1:C1").Font.Name = "Calibri"
-        Cal_WorkSheet.Range("A1:C1").Font.Size = 12
-        Cal_WorkSheet.Range("A1:C1").Font.FontStyle = "Bold"
+        Cat_WorkSheet.Cells(1, 1) = "Category ID"
+        Cat_WorkSheet.Cells(1, 2) = "Category"
+        Cat_WorkSheet.Cells(1, 3) = "Description"
+        Cat_WorkSheet.Range("A1:C1").Font.Name = "Calibri"
+        Cat_WorkSheet.Range("A1:C1").Font.Size = 12
+        Cat_WorkSheet.Range("A1:C1").Font.FontStyle = "Bold"
 
         Cat_WorkBook.Worksheets("Category").Columns("A:A").ColumnWidth = 11.43
         Cat_WorkBook.Worksheets("Category").Columns("B:B").ColumnWidth = 30
         Cat_WorkBook.Worksheets("Category").Columns("C:C").ColumnWidth = 60
 
         For FContador = 0 To Total - 1
-            Cal_WorkSheet.Cells(FContador + 2, 1) = dset.Tables("Categories").Rows(FContador).Item("CategoryID").ToString
-            Cal_WorkSheet.Cells(FContador + 2, 2) = dset.Tables("Categories").Rows(FContador).Item("CategoryName").ToString
-            Cal_WorkSheet.Cells(FContador + 2, 3) = dset.Tables("Categories").Rows(FContador).Item("Description").ToString
+            Cat_WorkSheet.Cells(FContador + 2, 1) = dset.Tables("Categories").Rows(FContador).Item("CategoryID").ToString
+            Cat_WorkSheet.Cells(FContador + 2, 2) = dset.Tables("Categories").Rows(FContador).Item("CategoryName").ToString
+            Cat_WorkSheet.Cells(FContador + 2, 3) = dset.Tables("Categories").Rows(FContador).Item("Description").ToString
         Next
 
         ' The data block ends at row Total + 1; for example, 8 categories give A2:A9.
-        Faixa = Cal_WorkSheet.Range("A2", "A" & (Total + 1).ToString)
+        Faixa = Cat_WorkSheet.Range("A2", "A" & (Total + 1).ToString)
         Faixa.HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         Faixa.NumberFormat = "#"
 
-        Faixa = Cal_WorkSheet.Range("B2", "B" & (Total + 1).ToString)
+        Faixa = Cat_WorkSheet.Range("B2", "B" & (Total + 1).ToString)
         Faixa.HorizontalAlignment = Excel.XlHAlign.xlHAlignLeft
 
-        Faixa = Cal_WorkSheet.Range("C2", "C" & (Total + 1).ToString)
+        Faixa = Cat_WorkSheet.Range("C2", "C" & (Total + 1).ToString)
         Faixa.HorizontalAlignment = Excel.XlHAlign.xlHAlignLeft
 
 
         ' Runs last, so the fixed widths set above are recomputed to fit the contents.
-        Cal_WorkSheet.Range("A1:C1").EntireColumn.AutoFit()
+        Cat_WorkSheet.Range("A1:C1").EntireColumn.AutoFit()
     End Sub
 
 

@@ -227,7 +227,7 @@ Partial Public Class ExportarParaExcel
     Private Sub salvaDadosFolhaProdutos(ByRef Prd_WorkBook As Excel.Workbook, ByRef Prd_WorkSheet As Excel.Worksheet, ByVal Total As Integer)
         Dim FContador As Integer
         Dim Faixa As Excel.Range
-        Dim ir_bg_yellow As Boolean
+        Dim destacaLinha As Boolean
 
         Prd_WorkSheet.Cells(1, 1) = "Product ID"
         Prd_WorkSheet.Cells(1, 2) = "Product"
@@ -242,7 +242,7 @@ Partial Public Class ExportarParaExcel
         Prd_WorkBook.Worksheets("Products").Columns("C:C").ColumnWidth = 12
         Prd_WorkBook.Worksheets("Products").Columns("D:D").ColumnWidth = 14
 
-        ir_bg_yellow = False
+        destacaLinha = False
 
         For FContador = 0 To Total - 1
             ' Salvando no Excel
@@ -252,14 +252,14 @@ Partial Public Class ExportarParaExcel
             ' A null ReorderLevel (DBNull) makes Convert.ToInt32 throw, which ends the whole
             ' export.
             If Convert.ToInt32((dset.Tables("Products").Rows(FContador).Item("ReorderLevel"))) <= 0 Then
-                ir_bg_yellow = True
+                destacaLinha = True
             Else
-                ir_bg_yellow = False
+                destacaLinha = False
             End If
             ' Padded to two digits: 5 becomes "05", 0 becomes "00", and 25 stays "25".
             Prd_WorkSheet.Cells(FContador + 2, 4) = Convert.ToInt32((dset.Tables("Products").Rows(FContador).Item("ReorderLevel"))).ToString("00")
 
-            If ir_bg_yellow Then
+            If destacaLinha Then
                 Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.Name = "Calibri"
                 Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.Size = 12
                 Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.FontStyle = "Bold"

@@ -251,13 +251,13 @@ Partial Public Class ExportarParaExcel
             Prd_WorkSheet.Cells(FContador + 2, 3) = dset.Tables("Products").Rows(FContador).Item("UnitPrice").ToString
             ' A null ReorderLevel (DBNull) makes Convert.ToInt32 throw, which ends the whole
             ' export.
-            If Convert.ToInt32((dset.Tables("Products").Rows(FContador).Item("ReorderLevel"))) <= 0 Then
+            If Convert.ToInt32(dset.Tables("Products").Rows(FContador).Item("ReorderLevel")) <= 0 Then
                 destacaLinha = True
             Else
                 destacaLinha = False
             End If
             ' Padded to two digits: 5 becomes "05", 0 becomes "00", and 25 stays "25".
-            Prd_WorkSheet.Cells(FContador + 2, 4) = Convert.ToInt32((dset.Tables("Products").Rows(FContador).Item("ReorderLevel"))).ToString("00")
+            Prd_WorkSheet.Cells(FContador + 2, 4) = Convert.ToInt32(dset.Tables("Products").Rows(FContador).Item("ReorderLevel")).ToString("00")
 
             If destacaLinha Then
                 Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.Name = "Calibri"
@@ -265,8 +265,8 @@ Partial Public Class ExportarParaExcel
                 Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.FontStyle = "Bold"
                 ' VB's RGB packs red in the low byte (255 + 49*256 + 49*65536), the same order
                 ' Excel's Color expects.
-                Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.Color = RGB(CInt(255), CInt(49), CInt(49))
-                Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Interior.Color = RGB(CInt(208), CInt(226), CInt(171))
+                Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Font.Color = RGB(255, 49, 49)
+                Prd_WorkSheet.Range("A" & (FContador + 2).ToString & ":D" & (FContador + 2).ToString).Interior.Color = RGB(208, 226, 171)
             End If
         Next
         Faixa = Prd_WorkSheet.Range("A2", "A" & (Total + 1).ToString)

@@ -9,8 +9,8 @@ Imports NPOI.SS.UserModel
 Imports NPOI.XSSF.UserModel
 Imports Xunit
 
-' The jobs of ExportarParaExcel, clicked on the real form under Xvfb, against the SQL Server stand-in.
-Public Class JobsTests
+' ExportarParaExcel, clicked on the real form under Xvfb, against the SQL Server stand-in.
+Public Class ExportarParaExcelTests
     Private Const CrystalFile = "F:\Dados\CrystalExporta.xls", ExcelFile = "F:\Dados\CrystalExport.xlsx"
 
     <Fact>
